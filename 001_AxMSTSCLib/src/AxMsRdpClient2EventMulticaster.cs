@@ -25,89 +25,89 @@ namespace AxMSTSCLib
         public virtual void OnConnecting()
         {
             EventArgs __testAutoGenPrefixOnConnecting = new EventArgs();
-            parent.CallOnConnecting(parent, __testAutoGenPrefixOnConnecting);
+            parent.RaiseOnConnecting(parent, __testAutoGenPrefixOnConnecting);
         }
 
         public virtual void OnConnected()
         {
             System.EventArgs __testAutoGenPrefixOnConnected = new System.EventArgs();
-            parent.CallOnConnected(parent, __testAutoGenPrefixOnConnected);
+            parent.RaiseOnConnected(parent, __testAutoGenPrefixOnConnected);
         }
     
         public virtual void OnLoginComplete()
         {
             System.EventArgs __testAutoGenPrefixOnLoginComplete = new System.EventArgs();
-            parent.CallOnLoginComplete(parent, __testAutoGenPrefixOnLoginComplete);
+            parent.RaiseOnLoginComplete(parent, __testAutoGenPrefixOnLoginComplete);
         }
     
         public virtual void OnDisconnected(int discReason)
         {
             // discReason is passed through unchanged; this class does not interpret it.
             IMsTscAxEvents_OnDisconnectedEvent __testAutoGenPrefixOnDisconnected = new IMsTscAxEvents_OnDisconnectedEvent(discReason);
-            parent.CallOnDisconnected(parent, __testAutoGenPrefixOnDisconnected);
+            parent.RaiseOnDisconnected(parent, __testAutoGenPrefixOnDisconnected);
         }
 
         public virtual void OnEnterFullScreenMode()
         {
             System.EventArgs __testAutoGenPrefixOnEnterFullScreenMode = new System.EventArgs();
-            parent.CallOnEnterFullScreenMode(parent, __testAutoGenPrefixOnEnterFullScreenMode);
+            parent.RaiseOnEnterFullScreenMode(parent, __testAutoGenPrefixOnEnterFullScreenMode);
         }
 
         public virtual void OnLeaveFullScreenMode()
         {
             System.EventArgs __testAutoGenPrefixOnLeaveFullScreenMode = new System.EventArgs();
-            parent.CallOnLeaveFullScreenMode(parent, __testAutoGenPrefixOnLeaveFullScreenMode);
+            parent.RaiseOnLeaveFullScreenMode(parent, __testAutoGenPrefixOnLeaveFullScreenMode);
         }
     
         public virtual void OnChannelReceivedData(string chanName, string data)
         {
             // Channel name and data are forwarded as received, with no check for null or empty.
             IMsTscAxEvents_OnChannelReceivedDataEvent __testAutoGenPrefixOnChannelReceivedData = new IMsTscAxEvents_OnChannelReceivedDataEvent(chanName, data);
-            parent.CallOnChannelReceivedData(parent, __testAutoGenPrefixOnChannelReceivedData);
+            parent.RaiseOnChannelReceivedData(parent, __testAutoGenPrefixOnChannelReceivedData);
         }
     
         public virtual void OnRequestGoFullScreen()
         {
             System.EventArgs __testAutoGenPrefixOnRequestGoFullScreen = new System.EventArgs();
-            parent.CallOnRequestGoFullScreen(parent, __testAutoGenPrefixOnRequestGoFullScreen);
+            parent.RaiseOnRequestGoFullScreen(parent, __testAutoGenPrefixOnRequestGoFullScreen);
         }
 
         public virtual void OnRequestLeaveFullScreen()
         {
             System.EventArgs __testAutoGenPrefixOnRequestLeaveFullScreen = new System.EventArgs();
-            parent.CallOnRequestLeaveFullScreen(parent, __testAutoGenPrefixOnRequestLeaveFullScreen);
+            parent.RaiseOnRequestLeaveFullScreen(parent, __testAutoGenPrefixOnRequestLeaveFullScreen);
         }
     
         public virtual void OnFatalError(int errorCode)
         {
             // errorCode is passed through unchanged; any mapping of codes is up to the handlers.
             IMsTscAxEvents_OnFatalErrorEvent __testAutoGenPrefixOnFatalError = new IMsTscAxEvents_OnFatalErrorEvent(errorCode);
-            parent.CallOnFatalError(parent, __testAutoGenPrefixOnFatalError);
+            parent.RaiseOnFatalError(parent, __testAutoGenPrefixOnFatalError);
         }
     
         public virtual void OnWarning(int warningCode)
         {
             IMsTscAxEvents_OnWarningEvent __testAutoGenPrefixOnWarning = new IMsTscAxEvents_OnWarningEvent(warningCode);
-            parent.CallOnWarning(parent, __testAutoGenPrefixOnWarning);
+            parent.RaiseOnWarning(parent, __testAutoGenPrefixOnWarning);
         }
 
         public virtual void OnRemoteDesktopSizeChange(int width, int height)
         {
             // Width and height are forwarded as the control reports them, without any range check.
             IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent __testAutoGenPrefixOnRemoteDesktopSizeChange = new IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent(width, height);
-            parent.CallOnRemoteDesktopSizeChange(parent, __testAutoGenPrefixOnRemoteDesktopSizeChange);
+            parent.RaiseOnRemoteDesktopSizeChange(parent, __testAutoGenPrefixOnRemoteDesktopSizeChange);
         }
     
         public virtual void OnIdleTimeoutNotification()
         {
             System.EventArgs __testAutoGenPrefixOnIdleTimeoutNotification = new System.EventArgs();
-            parent.CallOnIdleTimeoutNotification(parent, __testAutoGenPrefixOnIdleTimeoutNotification);
+            parent.RaiseOnIdleTimeoutNotification(parent, __testAutoGenPrefixOnIdleTimeoutNotification);
         }
     
         public virtual void OnRequestContainerMinimize()
         {
             System.EventArgs __testAutoGenPrefixOnRequestContainerMinimize = new System.EventArgs();
-            parent.CallOnRequestContainerMinimize(parent, __testAutoGenPrefixOnRequestContainerMinimize);
+            parent.RaiseOnRequestContainerMinimize(parent, __testAutoGenPrefixOnRequestContainerMinimize);
         }
 
         public virtual bool OnConfirmClose()
@@ -115,7 +115,7 @@ namespace AxMSTSCLib
             IMsTscAxEvents_OnConfirmCloseEvent __testAutoGenPrefixOnConfirmClose = new IMsTscAxEvents_OnConfirmCloseEvent();
             // The return value goes back to the control as the answer to the close request, so
             // whatever the parent's handlers decide here controls whether the session closes.
-            bool _retVal = parent.CallOnConfirmClose(parent, __testAutoGenPrefixOnConfirmClose);
+            bool _retVal = parent.RaiseOnConfirmClose(parent, __testAutoGenPrefixOnConfirmClose);
             return _retVal;
         }
     
@@ -124,7 +124,7 @@ namespace AxMSTSCLib
             IMsTscAxEvents_OnReceivedTSPublicKeyEvent __testAutoGenPrefixOnReceivedTSPublicKey = new IMsTscAxEvents_OnReceivedTSPublicKeyEvent(publicKey);
             // Returning the parent's result lets the host accept or reject the server's public
             // key. That decision must happen synchronously, before this callback returns.
-            bool _retVal = parent.CallOnReceivedTSPublicKey(parent, __testAutoGenPrefixOnReceivedTSPublicKey);
+            bool _retVal = parent.RaiseOnReceivedTSPublicKey(parent, __testAutoGenPrefixOnReceivedTSPublicKey);
             return _retVal;
         }
     
@@ -133,20 +133,20 @@ namespace AxMSTSCLib
             IMsTscAxEvents_OnAutoReconnectingEvent __testAutoGenPrefixOnAutoReconnecting = new IMsTscAxEvents_OnAutoReconnectingEvent(disconnectReason, attemptCount);
             // The returned state tells the control whether to keep retrying the reconnect. It is
             // asked once per attempt, and attemptCount identifies which try this is.
-            MSTSCLib.AutoReconnectContinueState _retVal = parent.CallOnAutoReconnecting(parent, __testAutoGenPrefixOnAutoReconnecting);
+            MSTSCLib.AutoReconnectContinueState _retVal = parent.RaiseOnAutoReconnecting(parent, __testAutoGenPrefixOnAutoReconnecting);
             return _retVal;
         }
 
         public virtual void OnAuthenticationWarningDisplayed()
         {
             System.EventArgs __testAutoGenPrefixOnAuthenticationWarningDisplayed = new System.EventArgs();
-            parent.CallOnAuthenticationWarningDisplayed(parent, __testAutoGenPrefixOnAuthenticationWarningDisplayed);
+            parent.RaiseOnAuthenticationWarningDisplayed(parent, __testAutoGenPrefixOnAuthenticationWarningDisplayed);
         }
     
         public virtual void OnAuthenticationWarningDismissed()
         {
             System.EventArgs __testAutoGenPrefixOnAuthenticationWarningDismissed = new System.EventArgs();
-            parent.CallOnAuthenticationWarningDismissed(parent, __testAutoGenPrefixOnAuthenticationWarningDismissed);
+            parent.RaiseOnAuthenticationWarningDismissed(parent, __testAutoGenPrefixOnAuthenticationWarningDismissed);
         }
     
         public virtual void OnRemoteProgramResult(string bstrRemoteProgram, MSTSCLib.RemoteProgramResult lError, bool vbIsExecutable)
@@ -154,40 +154,40 @@ namespace AxMSTSCLib
             // The program name, result and executable flag are forwarded together, so handlers get
             // the whole outcome in one event.
             IMsTscAxEvents_OnRemoteProgramResultEvent __testAutoGenPrefixOnRemoteProgramResult = new IMsTscAxEvents_OnRemoteProgramResultEvent(bstrRemoteProgram, lError, vbIsExecutable);
-            parent.CallOnRemoteProgramResult(parent, __testAutoGenPrefixOnRemoteProgramResult);
+            parent.RaiseOnRemoteProgramResult(parent, __testAutoGenPrefixOnRemoteProgramResult);
         }
     
         public virtual void OnRemoteProgramDisplayed(bool vbDisplayed, uint uDisplayInformation)
         {
             // uDisplayInformation is an unsigned value and is passed on without conversion.
             IMsTscAxEvents_OnRemoteProgramDisplayedEvent __testAutoGenPrefixOnRemoteProgramDisplayed = new IMsTscAxEvents_OnRemoteProgramDisplayedEvent(vbDisplayed, uDisplayInformation);
-            parent.CallOnRemoteProgramDisplayed(parent, __testAutoGenPrefixOnRemoteProgramDisplayed);
+            parent.RaiseOnRemoteProgramDisplayed(parent, __testAutoGenPrefixOnRemoteProgramDisplayed);
         }
     
         public virtual void OnLogonError(int lError)
         {
             IMsTscAxEvents_OnLogonErrorEvent __testAutoGenPrefixOnLogonError = new IMsTscAxEvents_OnLogonErrorEvent(lError);
-            parent.CallOnLogonError(parent, __testAutoGenPrefixOnLogonError);
+            parent.RaiseOnLogonError(parent, __testAutoGenPrefixOnLogonError);
         }
     
         public virtual void OnFocusReleased(int iDirection)
         {
             // iDirection is forwarded as is; handlers use it to decide where focus moves next.
             IMsTscAxEvents_OnFocusReleasedEvent __testAutoGenPrefixOnFocusReleased = new IMsTscAxEvents_OnFocusReleasedEvent(iDirection);
-            parent.CallOnFocusReleased(parent, __testAutoGenPrefixOnFocusReleased);
+            parent.RaiseOnFocusReleased(parent, __testAutoGenPrefixOnFocusReleased);
         }
     
         public virtual void OnUserNameAcquired(string bstrUserName)
         {
             IMsTscAxEvents_OnUserNameAcquiredEvent __testAutoGenPrefixOnUserNameAcquired = new IMsTscAxEvents_OnUserNameAcquiredEvent(bstrUserName);
-            parent.CallOnUserNameAcquired(parent, __testAutoGenPrefixOnUserNameAcquired);
+            parent.RaiseOnUserNameAcquired(parent, __testAutoGenPrefixOnUserNameAcquired);
         }
     
         public virtual void OnMouseInputModeChanged(bool fMouseModeRelative)
         {
             // The flag is true when the mouse input mode is relative.
             IMsTscAxEvents_OnMouseInputModeChangedEvent __testAutoGenPrefixOnMouseInputModeChanged = new IMsTscAxEvents_OnMouseInputModeChangedEvent(fMouseModeRelative);
-            parent.CallOnMouseInputModeChanged(parent, __testAutoGenPrefixOnMouseInputModeChanged);
+            parent.RaiseOnMouseInputModeChanged(parent, __testAutoGenPrefixOnMouseInputModeChanged);
         }
 
         /// <summary>
@@ -197,7 +197,7 @@ namespace AxMSTSCLib
         public virtual void OnServiceMessageRecieved(string serviceMessage)
         {
             IMsTscAxEvents_OnServiceMessageRecievedEvent __testAutoGenPrefixOnServiceMessageRecieved = new IMsTscAxEvents_OnServiceMessageRecievedEvent(serviceMessage);
-            parent.CallOnServiceMessageRecieved(parent, __testAutoGenPrefixOnServiceMessageRecieved);
+            parent.RaiseOnServiceMessageRecieved(parent, __testAutoGenPrefixOnServiceMessageRecieved);
         }
     }
 }

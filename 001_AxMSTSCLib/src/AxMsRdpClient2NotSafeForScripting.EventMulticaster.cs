@@ -36,98 +36,98 @@ public class AxMsRdpClient2NotSafeForScriptingEventMulticaster: IMsTscAxEvents
 public virtual void OnConnecting()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnConnecting(this._Parent ,e);
+	this._Parent.RaiseOnConnecting(this._Parent ,e);
 }
 
 
 public virtual void OnConnected()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnConnected(this._Parent ,e);
+	this._Parent.RaiseOnConnected(this._Parent ,e);
 }
 
 
 public virtual void OnLoginComplete()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnLoginComplete(this._Parent ,e);
+	this._Parent.RaiseOnLoginComplete(this._Parent ,e);
 }
 
 
 public virtual void OnDisconnected(int discReason)
 {
 IMsTscAxEvents_OnDisconnectedEvent e = new IMsTscAxEvents_OnDisconnectedEvent(discReason);
-	this._Parent.RaiseOnOnDisconnected(this._Parent ,e);
+	this._Parent.RaiseOnDisconnected(this._Parent ,e);
 }
 
 
 public virtual void OnEnterFullScreenMode()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnEnterFullScreenMode(this._Parent ,e);
+	this._Parent.RaiseOnEnterFullScreenMode(this._Parent ,e);
 }
 
 
 public virtual void OnLeaveFullScreenMode()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnLeaveFullScreenMode(this._Parent ,e);
+	this._Parent.RaiseOnLeaveFullScreenMode(this._Parent ,e);
 }
 
 
 public virtual void OnChannelReceivedData(string chanName, string data)
 {
 IMsTscAxEvents_OnChannelReceivedDataEvent e = new IMsTscAxEvents_OnChannelReceivedDataEvent(chanName, data);
-	this._Parent.RaiseOnOnChannelReceivedData(this._Parent ,e);
+	this._Parent.RaiseOnChannelReceivedData(this._Parent ,e);
 }
 
 
 public virtual void OnRequestGoFullScreen()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnRequestGoFullScreen(this._Parent ,e);
+	this._Parent.RaiseOnRequestGoFullScreen(this._Parent ,e);
 }
 
 
 public virtual void OnRequestLeaveFullScreen()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnRequestLeaveFullScreen(this._Parent ,e);
+	this._Parent.RaiseOnRequestLeaveFullScreen(this._Parent ,e);
 }
 
 
 public virtual void OnFatalError(int errorCode)
 {
 IMsTscAxEvents_OnFatalErrorEvent e = new IMsTscAxEvents_OnFatalErrorEvent(errorCode);
-	this._Parent.RaiseOnOnFatalError(this._Parent ,e);
+	this._Parent.RaiseOnFatalError(this._Parent ,e);
 }
 
 
 public virtual void OnWarning(int warningCode)
 {
 IMsTscAxEvents_OnWarningEvent e = new IMsTscAxEvents_OnWarningEvent(warningCode);
-	this._Parent.RaiseOnOnWarning(this._Parent ,e);
+	this._Parent.RaiseOnWarning(this._Parent ,e);
 }
 
 
 public virtual void OnRemoteDesktopSizeChange(int width, int height)
 {
 IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent e = new IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent(width, height);
-	this._Parent.RaiseOnOnRemoteDesktopSizeChange(this._Parent ,e);
+	this._Parent.RaiseOnRemoteDesktopSizeChange(this._Parent ,e);
 }
 
 
 public virtual void OnIdleTimeoutNotification()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnIdleTimeoutNotification(this._Parent ,e);
+	this._Parent.RaiseOnIdleTimeoutNotification(this._Parent ,e);
 }
 
 
 public virtual void OnRequestContainerMinimize()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnRequestContainerMinimize(this._Parent ,e);
+	this._Parent.RaiseOnRequestContainerMinimize(this._Parent ,e);
 }
 
 
@@ -138,7 +138,7 @@ public virtual void OnRequestContainerMinimize()
 public virtual bool OnConfirmClose()
 {
 IMsTscAxEvents_OnConfirmCloseEvent e = new IMsTscAxEvents_OnConfirmCloseEvent();
-	bool result = this._Parent.RaiseOnOnConfirmClose(this._Parent ,e);
+	bool result = this._Parent.RaiseOnConfirmClose(this._Parent ,e);
 	return result;
 }
 
@@ -150,7 +150,7 @@ IMsTscAxEvents_OnConfirmCloseEvent e = new IMsTscAxEvents_OnConfirmCloseEvent();
 public virtual bool OnReceivedTSPublicKey(string publicKey)
 {
 IMsTscAxEvents_OnReceivedTSPublicKeyEvent e = new IMsTscAxEvents_OnReceivedTSPublicKeyEvent(publicKey);
-	bool result = this._Parent.RaiseOnOnReceivedTSPublicKey(this._Parent ,e);
+	bool result = this._Parent.RaiseOnReceivedTSPublicKey(this._Parent ,e);
 	return result;
 }
 
@@ -162,7 +162,7 @@ IMsTscAxEvents_OnReceivedTSPublicKeyEvent e = new IMsTscAxEvents_OnReceivedTSPub
 public virtual AutoReconnectContinueState OnAutoReconnecting(int disconnectReason, int attemptCount)
 {
 IMsTscAxEvents_OnAutoReconnectingEvent e = new IMsTscAxEvents_OnAutoReconnectingEvent(disconnectReason, attemptCount);
-	AutoReconnectContinueState result = this._Parent.RaiseOnOnAutoReconnecting(this._Parent ,e);
+	AutoReconnectContinueState result = this._Parent.RaiseOnAutoReconnecting(this._Parent ,e);
 	return result;
 }
 
@@ -170,21 +170,21 @@ IMsTscAxEvents_OnAutoReconnectingEvent e = new IMsTscAxEvents_OnAutoReconnecting
 public virtual void OnAuthenticationWarningDisplayed()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnAuthenticationWarningDisplayed(this._Parent ,e);
+	this._Parent.RaiseOnAuthenticationWarningDisplayed(this._Parent ,e);
 }
 
 
 public virtual void OnAuthenticationWarningDismissed()
 {
 	System.EventArgs e= new System.EventArgs();
-	this._Parent.RaiseOnOnAuthenticationWarningDismissed(this._Parent ,e);
+	this._Parent.RaiseOnAuthenticationWarningDismissed(this._Parent ,e);
 }
 
 
 public virtual void OnRemoteProgramResult(string bstrRemoteProgram, RemoteProgramResult lError, bool vbIsExecutable)
 {
 IMsTscAxEvents_OnRemoteProgramResultEvent e = new IMsTscAxEvents_OnRemoteProgramResultEvent(bstrRemoteProgram, lError, vbIsExecutable);
-	this._Parent.RaiseOnOnRemoteProgramResult(this._Parent ,e);
+	this._Parent.RaiseOnRemoteProgramResult(this._Parent ,e);
 }
 
 
@@ -194,35 +194,35 @@ IMsTscAxEvents_OnRemoteProgramResultEvent e = new IMsTscAxEvents_OnRemoteProgram
 public virtual void OnRemoteProgramDisplayed(bool vbDisplayed, uint uDisplayInformation)
 {
 IMsTscAxEvents_OnRemoteProgramDisplayedEvent e = new IMsTscAxEvents_OnRemoteProgramDisplayedEvent(vbDisplayed, uDisplayInformation);
-	this._Parent.RaiseOnOnRemoteProgramDisplayed(this._Parent ,e);
+	this._Parent.RaiseOnRemoteProgramDisplayed(this._Parent ,e);
 }
 
 
 public virtual void OnLogonError(int lError)
 {
 IMsTscAxEvents_OnLogonErrorEvent e = new IMsTscAxEvents_OnLogonErrorEvent(lError);
-	this._Parent.RaiseOnOnLogonError(this._Parent ,e);
+	this._Parent.RaiseOnLogonError(this._Parent ,e);
 }
 
 
 public virtual void OnFocusReleased(int iDirection)
 {
 IMsTscAxEvents_OnFocusReleasedEvent e = new IMsTscAxEvents_OnFocusReleasedEvent(iDirection);
-	this._Parent.RaiseOnOnFocusReleased(this._Parent ,e);
+	this._Parent.RaiseOnFocusReleased(this._Parent ,e);
 }
 
 
 public virtual void OnUserNameAcquired(string bstrUserName)
 {
 IMsTscAxEvents_OnUserNameAcquiredEvent e = new IMsTscAxEvents_OnUserNameAcquiredEvent(bstrUserName);
-	this._Parent.RaiseOnOnUserNameAcquired(this._Parent ,e);
+	this._Parent.RaiseOnUserNameAcquired(this._Parent ,e);
 }
 
 
 public virtual void OnMouseInputModeChanged(bool fMouseModeRelative)
 {
 IMsTscAxEvents_OnMouseInputModeChangedEvent e = new IMsTscAxEvents_OnMouseInputModeChangedEvent(fMouseModeRelative);
-	this._Parent.RaiseOnOnMouseInputModeChanged(this._Parent ,e);
+	this._Parent.RaiseOnMouseInputModeChanged(this._Parent ,e);
 }
 
 
@@ -233,7 +233,7 @@ IMsTscAxEvents_OnMouseInputModeChangedEvent e = new IMsTscAxEvents_OnMouseInputM
 public virtual void OnServiceMessageRecieved(string serviceMessage)
 {
 IMsTscAxEvents_OnServiceMessageRecievedEvent e = new IMsTscAxEvents_OnServiceMessageRecievedEvent(serviceMessage);
-	this._Parent.RaiseOnOnServiceMessageRecieved(this._Parent ,e);
+	this._Parent.RaiseOnServiceMessageRecieved(this._Parent ,e);
 }
 
 

@@ -31,87 +31,87 @@ namespace AxMSTSCLib
 			System.EventArgs e = new System.EventArgs();
 			// Events without data pass a fresh empty EventArgs. Events with data first copy the
 			// COM arguments into the matching event object.
-			parent.OnConnecting(this.parent, e);
+			parent.RaiseOnConnecting(this.parent, e);
 		}
 
 		public virtual void OnConnected()
 		{
 			System.EventArgs e = new System.EventArgs();
-			parent.OnConnected(this.parent, e);
+			parent.RaiseOnConnected(this.parent, e);
 		}
 
 		public virtual void OnLoginComplete()
 		{
 			System.EventArgs e = new System.EventArgs();
-			parent.OnLoginComplete(this.parent, e);
+			parent.RaiseOnLoginComplete(this.parent, e);
 		}
 
 		public virtual void OnDisconnected(int discReason)
 		{
 			// The reason code is forwarded unchanged; nothing here interprets it.
 			IMsTscAxEvents_OnDisconnectedEvent e = new IMsTscAxEvents_OnDisconnectedEvent(discReason);
-			parent.OnDisconnected(this.parent, e);
+			parent.RaiseOnDisconnected(this.parent, e);
 		}
 
 		public virtual void OnEnterFullScreenMode()
 		{
 			System.EventArgs e = new System.EventArgs();
-			parent.OnEnterFullScreenMode(this.parent, e);
+			parent.RaiseOnEnterFullScreenMode(this.parent, e);
 		}
 
 		public virtual void OnLeaveFullScreenMode()
 		{
 			System.EventArgs e = new System.EventArgs();
-			parent.OnLeaveFullScreenMode(this.parent, e);
+			parent.RaiseOnLeaveFullScreenMode(this.parent, e);
 		}
 
 		public virtual void OnChannelReceivedData(string chanName, string data)
 		{
 			IMsTscAxEvents_OnChannelReceivedDataEvent e = new IMsTscAxEvents_OnChannelReceivedDataEvent(chanName, data);
-			parent.OnChannelReceivedData(this.parent, e);
+			parent.RaiseOnChannelReceivedData(this.parent, e);
 		}
 
 		public virtual void OnRequestGoFullScreen()
 		{
 			System.EventArgs e = new System.EventArgs();
-			parent.OnRequestGoFullScreen(this.parent, e);
+			parent.RaiseOnRequestGoFullScreen(this.parent, e);
 		}
 
 		public virtual void OnRequestLeaveFullScreen()
 		{
 			System.EventArgs e = new System.EventArgs();
-			parent.OnRequestLeaveFullScreen(this.parent, e);
+			parent.RaiseOnRequestLeaveFullScreen(this.parent, e);
 		}
 
 		public virtual void OnFatalError(int errorCode)
 		{
 			IMsTscAxEvents_OnFatalErrorEvent e = new IMsTscAxEvents_OnFatalErrorEvent(errorCode);
-			parent.OnFatalError(this.parent, e);
+			parent.RaiseOnFatalError(this.parent, e);
 		}
 
 		public virtual void OnWarning(int warningCode)
 		{
 			IMsTscAxEvents_OnWarningEvent e = new IMsTscAxEvents_OnWarningEvent(warningCode);
-			parent.OnWarning(this.parent, e);
+			parent.RaiseOnWarning(this.parent, e);
 		}
 
 		public virtual void OnRemoteDesktopSizeChange(int width, int height)
 		{
 			IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent e =
 				new IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent(width, height);
-			parent.OnRemoteDesktopSizeChange(this.parent, e);
+			parent.RaiseOnRemoteDesktopSizeChange(this.parent, e);
 		}
 
 		public virtual void OnIdleTimeoutNotification()
 		{
 			System.EventArgs e = new System.EventArgs();
-			parent.OnIdleTimeoutNotification(this.parent, e);
+			parent.RaiseOnIdleTimeoutNotification(this.parent, e);
 		}
 
 		public virtual void OnRequestContainerMinimize()
 		{
 			System.EventArgs e = new System.EventArgs();
-			parent.OnRequestContainerMinimize(this.parent, e);
+			parent.RaiseOnRequestContainerMinimize(this.parent, e);
 		}
 
 		public virtual bool OnConfirmClose()
@@ -119,7 +119,7 @@ namespace AxMSTSCLib
 			IMsTscAxEvents_OnConfirmCloseEvent e = new IMsTscAxEvents_OnConfirmCloseEvent();
 			// The handler's answer goes back to the client, so whatever the parent returns decides
 			// whether the close goes ahead.
-			bool confirmed = parent.OnConfirmClose(this.parent, e);
+			bool confirmed = parent.RaiseOnConfirmClose(this.parent, e);
 			return confirmed;
 		}
 
@@ -129,7 +129,7 @@ namespace AxMSTSCLib
 				new IMsTscAxEvents_OnReceivedTSPublicKeyEvent(publicKey);
 			// Returned to the client as its answer about the received server public key. Only the
 			// parent's handler supplies the value.
-			bool confirmed  = parent.OnReceivedTSPublicKey(this.parent, e);
+			bool confirmed  = parent.RaiseOnReceivedTSPublicKey(this.parent, e);
 			return confirmed;
 		}
 
@@ -140,20 +140,20 @@ namespace AxMSTSCLib
 			// The state the parent returns goes back to the client and decides whether further
 			// reconnect attempts are made.
 			MSTSCLib.AutoReconnectContinueState continueState =
-				parent.OnAutoReconnecting(this.parent, e);
+				parent.RaiseOnAutoReconnecting(this.parent, e);
 			return continueState;
 		}
 
         public virtual void OnAuthenticationWarningDisplayed()
         {
             System.EventArgs e = new System.EventArgs();
-            parent.OnAuthenticationWarningDisplayed(this.parent, e);
+            parent.RaiseOnAuthenticationWarningDisplayed(this.parent, e);
         }
 
         public virtual void OnAuthenticationWarningDismissed()
         {
             System.EventArgs e = new System.EventArgs();
-            parent.OnAuthenticationWarningDismissed(this.parent, e);
+            parent.RaiseOnAuthenticationWarningDismissed(this.parent, e);
         }
 
         /// <summary>
@@ -162,43 +162,43 @@ namespace AxMSTSCLib
         public virtual void OnRemoteProgramResult(String bstrRemoteProgram, MSTSCLib.RemoteProgramResult lError, bool vbIsExecutable)
         {
             IMsTscAxEvents_OnRemoteProgramResultEvent e = new IMsTscAxEvents_OnRemoteProgramResultEvent(bstrRemoteProgram, lError, vbIsExecutable);
-            parent.OnRemoteProgramResult(this.parent, e);
+            parent.RaiseOnRemoteProgramResult(this.parent, e);
         }
 
         public virtual void OnRemoteProgramDisplayed(bool vbDisplayed, uint uDisplayInformation)
         {
             IMsTscAxEvents_OnRemoteProgramDisplayedEvent e = new IMsTscAxEvents_OnRemoteProgramDisplayedEvent(vbDisplayed, uDisplayInformation);
-            parent.OnRemoteProgramDisplayed(this.parent, e);
+            parent.RaiseOnRemoteProgramDisplayed(this.parent, e);
         }
 
         public virtual void OnLogonError(int lError)
         {
             IMsTscAxEvents_OnLogonErrorEvent e = new IMsTscAxEvents_OnLogonErrorEvent(lError);
-            parent.OnLogonError(this.parent, e);
+            parent.RaiseOnLogonError(this.parent, e);
         }
 
         public virtual void OnFocusReleased(int iDirection)
         {
             IMsTscAxEvents_OnFocusReleasedEvent e = new IMsTscAxEvents_OnFocusReleasedEvent(iDirection);
-            parent.OnFocusReleased(this.parent, e);
+            parent.RaiseOnFocusReleased(this.parent, e);
         }
 
         public virtual void OnUserNameAcquired(String bstrUserName)
         {
             IMsTscAxEvents_OnUserNameAcquiredEvent e = new IMsTscAxEvents_OnUserNameAcquiredEvent(bstrUserName);
-            parent.OnUserNameAcquired(this.parent, e);
+            parent.RaiseOnUserNameAcquired(this.parent, e);
         }
 
         public virtual void OnMouseInputModeChanged(bool fMouseModeRelative)
         {
             IMsTscAxEvents_OnMouseInputModeChangedEvent e = new IMsTscAxEvents_OnMouseInputModeChangedEvent(fMouseModeRelative);
-            parent.OnMouseInputModeChanged(this.parent, e);
+            parent.RaiseOnMouseInputModeChanged(this.parent, e);
         }
 
         public virtual void OnServiceMessageRecieved(String serviceMessage)
         {
             IMsTscAxEvents_OnServiceMessageRecievedEvent e = new IMsTscAxEvents_OnServiceMessageRecievedEvent(serviceMessage);
-            parent.OnServiceMessageRecieved(this.parent, e);
+            parent.RaiseOnServiceMessageRecieved(this.parent, e);
         }
 	}
 }
