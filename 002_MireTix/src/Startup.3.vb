@@ -124,6 +124,7 @@ Partial Public Class Startup
         Boolean.TryParse(dlg.iniGetSectionFieldValue(strGeneralSection, strFieldNoCredentialFile, strDefaultBoolValue), IniVal_BNoCredentialFile)
         Boolean.TryParse(dlg.iniGetSectionFieldValue(strGeneralSection, "SmartSizing", strDefaultBoolValue), IniVal_BSmartSizing)
         Boolean.TryParse(dlg.iniGetSectionFieldValue(strGeneralSection, strFieldSavePassword, strDefaultOnOffValue), IniVal_BSavePassword)
+        Integer.TryParse(dlg.iniGetSectionFieldValue(strGeneralSection, "LogonMode", strDefaultIntValue), iniLogonMode)
         Boolean.TryParse(dlg.iniGetSectionFieldValue(strGeneralSection, strFieldDontShowScreenMultiMon, strDefaultBoolValue), bIniDontShowScreenMultiMon)
         Boolean.TryParse(dlg.iniGetSectionFieldValue(strGeneralSection, "SmartSizingOff", strDefaultBoolValue), IniVal_BSmartSizingOff)
 
