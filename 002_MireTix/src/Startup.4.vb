@@ -46,8 +46,7 @@ Partial Public Class Startup
     ''' </summary>
     Friend Function CheckAppUpdate(ByVal bForce As Boolean) As Boolean
         If iniUpdateMode = 0 OrElse iniStartAppPath.Equals(iniWorkingDir, StringComparison.OrdinalIgnoreCase) Then Return False
-        Dim workingCopy As Version = GetProgramVersion(iniWorkingDir)
-        If Not bForce AndAlso workingCopy IsNot Nothing AndAlso workingCopy >= GetProgramVersion(iniStartAppPath) Then Return False
+        If Not bForce AndAlso IsAutoUpdaterActive() Then Return False
         Directory.CreateDirectory(iniWorkingDir)
         For Each startFile As String In Directory.GetFiles(iniStartAppPath)
             File.Copy(startFile, Path.Combine(iniWorkingDir, Path.GetFileName(startFile)), True)
