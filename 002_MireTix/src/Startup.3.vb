@@ -82,6 +82,7 @@ Partial Public Class Startup
                 iniWorkingDir = Path.Combine(iniGeneralPathToLocal, strDefaultSubDirName)
             End If
         End If
+        If iniWorkingDir.EndsWith("\") = False Then iniWorkingDir = iniWorkingDir & "\"
 
         'check for autoupdate
         If (IsAutoUpdaterActive() AndAlso Not iniStartAppPath.Equals(iniWorkingDir, StringComparison.OrdinalIgnoreCase)) OrElse CheckAppUpdate(False) Then
@@ -417,9 +418,9 @@ Partial Public Class Startup
                                 iniProxyUserID = sProxyUser
                             End If
                         End If
-                        regCredentials.Close()
-                        regCredentials = Nothing
                     End If
+                    regCredentials.Close()
+                    regCredentials = Nothing
                 End If
             Catch
             End Try

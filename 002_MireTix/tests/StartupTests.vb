@@ -102,7 +102,9 @@ Public Class StartupTests
 
     <Fact>
     Public Sub CopiesTheProgramIntoTheWorkingFolderWhenItsCopyIsMissingOrOlder()
-        Dim f As Startup = Start("")
+        ' a working folder given without a closing separator is still the folder the program runs from
+        Dim f As Startup = Start("[Update]" & vbCrLf & "SubDir=" & programFolder.TrimEnd(Path.DirectorySeparatorChar))
+        Assert.True(isStartAppUpdated)
         iniUpdateMode = 1
         iniWorkingDir = Path.Combine(localFolder, "Bin")
 
