@@ -24,170 +24,170 @@ namespace AxMSTSCLib
 
         public virtual void OnConnecting()
         {
-            EventArgs __testAutoGenPrefixOnConnecting = new EventArgs();
-            parent.RaiseOnConnecting(parent, __testAutoGenPrefixOnConnecting);
+            EventArgs e = new EventArgs();
+            parent.RaiseOnConnecting(parent, e);
         }
 
         public virtual void OnConnected()
         {
-            System.EventArgs __testAutoGenPrefixOnConnected = new System.EventArgs();
-            parent.RaiseOnConnected(parent, __testAutoGenPrefixOnConnected);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnConnected(parent, e);
         }
     
         public virtual void OnLoginComplete()
         {
-            System.EventArgs __testAutoGenPrefixOnLoginComplete = new System.EventArgs();
-            parent.RaiseOnLoginComplete(parent, __testAutoGenPrefixOnLoginComplete);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnLoginComplete(parent, e);
         }
     
         public virtual void OnDisconnected(int discReason)
         {
             // discReason is passed through unchanged; this class does not interpret it.
-            IMsTscAxEvents_OnDisconnectedEvent __testAutoGenPrefixOnDisconnected = new IMsTscAxEvents_OnDisconnectedEvent(discReason);
-            parent.RaiseOnDisconnected(parent, __testAutoGenPrefixOnDisconnected);
+            IMsTscAxEvents_OnDisconnectedEvent e = new IMsTscAxEvents_OnDisconnectedEvent(discReason);
+            parent.RaiseOnDisconnected(parent, e);
         }
 
         public virtual void OnEnterFullScreenMode()
         {
-            System.EventArgs __testAutoGenPrefixOnEnterFullScreenMode = new System.EventArgs();
-            parent.RaiseOnEnterFullScreenMode(parent, __testAutoGenPrefixOnEnterFullScreenMode);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnEnterFullScreenMode(parent, e);
         }
 
         public virtual void OnLeaveFullScreenMode()
         {
-            System.EventArgs __testAutoGenPrefixOnLeaveFullScreenMode = new System.EventArgs();
-            parent.RaiseOnLeaveFullScreenMode(parent, __testAutoGenPrefixOnLeaveFullScreenMode);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnLeaveFullScreenMode(parent, e);
         }
     
         public virtual void OnChannelReceivedData(string chanName, string data)
         {
             // Channel name and data are forwarded as received, with no check for null or empty.
-            IMsTscAxEvents_OnChannelReceivedDataEvent __testAutoGenPrefixOnChannelReceivedData = new IMsTscAxEvents_OnChannelReceivedDataEvent(chanName, data);
-            parent.RaiseOnChannelReceivedData(parent, __testAutoGenPrefixOnChannelReceivedData);
+            IMsTscAxEvents_OnChannelReceivedDataEvent e = new IMsTscAxEvents_OnChannelReceivedDataEvent(chanName, data);
+            parent.RaiseOnChannelReceivedData(parent, e);
         }
     
         public virtual void OnRequestGoFullScreen()
         {
-            System.EventArgs __testAutoGenPrefixOnRequestGoFullScreen = new System.EventArgs();
-            parent.RaiseOnRequestGoFullScreen(parent, __testAutoGenPrefixOnRequestGoFullScreen);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnRequestGoFullScreen(parent, e);
         }
 
         public virtual void OnRequestLeaveFullScreen()
         {
-            System.EventArgs __testAutoGenPrefixOnRequestLeaveFullScreen = new System.EventArgs();
-            parent.RaiseOnRequestLeaveFullScreen(parent, __testAutoGenPrefixOnRequestLeaveFullScreen);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnRequestLeaveFullScreen(parent, e);
         }
     
         public virtual void OnFatalError(int errorCode)
         {
             // errorCode is passed through unchanged; any mapping of codes is up to the handlers.
-            IMsTscAxEvents_OnFatalErrorEvent __testAutoGenPrefixOnFatalError = new IMsTscAxEvents_OnFatalErrorEvent(errorCode);
-            parent.RaiseOnFatalError(parent, __testAutoGenPrefixOnFatalError);
+            IMsTscAxEvents_OnFatalErrorEvent e = new IMsTscAxEvents_OnFatalErrorEvent(errorCode);
+            parent.RaiseOnFatalError(parent, e);
         }
     
         public virtual void OnWarning(int warningCode)
         {
-            IMsTscAxEvents_OnWarningEvent __testAutoGenPrefixOnWarning = new IMsTscAxEvents_OnWarningEvent(warningCode);
-            parent.RaiseOnWarning(parent, __testAutoGenPrefixOnWarning);
+            IMsTscAxEvents_OnWarningEvent e = new IMsTscAxEvents_OnWarningEvent(warningCode);
+            parent.RaiseOnWarning(parent, e);
         }
 
         public virtual void OnRemoteDesktopSizeChange(int width, int height)
         {
             // Width and height are forwarded as the control reports them, without any range check.
-            IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent __testAutoGenPrefixOnRemoteDesktopSizeChange = new IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent(width, height);
-            parent.RaiseOnRemoteDesktopSizeChange(parent, __testAutoGenPrefixOnRemoteDesktopSizeChange);
+            IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent e = new IMsTscAxEvents_OnRemoteDesktopSizeChangeEvent(width, height);
+            parent.RaiseOnRemoteDesktopSizeChange(parent, e);
         }
     
         public virtual void OnIdleTimeoutNotification()
         {
-            System.EventArgs __testAutoGenPrefixOnIdleTimeoutNotification = new System.EventArgs();
-            parent.RaiseOnIdleTimeoutNotification(parent, __testAutoGenPrefixOnIdleTimeoutNotification);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnIdleTimeoutNotification(parent, e);
         }
     
         public virtual void OnRequestContainerMinimize()
         {
-            System.EventArgs __testAutoGenPrefixOnRequestContainerMinimize = new System.EventArgs();
-            parent.RaiseOnRequestContainerMinimize(parent, __testAutoGenPrefixOnRequestContainerMinimize);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnRequestContainerMinimize(parent, e);
         }
 
         public virtual bool OnConfirmClose()
         {
-            IMsTscAxEvents_OnConfirmCloseEvent __testAutoGenPrefixOnConfirmClose = new IMsTscAxEvents_OnConfirmCloseEvent();
+            IMsTscAxEvents_OnConfirmCloseEvent e = new IMsTscAxEvents_OnConfirmCloseEvent();
             // The return value goes back to the control as the answer to the close request, so
             // whatever the parent's handlers decide here controls whether the session closes.
-            bool _retVal = parent.RaiseOnConfirmClose(parent, __testAutoGenPrefixOnConfirmClose);
+            bool _retVal = parent.RaiseOnConfirmClose(parent, e);
             return _retVal;
         }
     
         public virtual bool OnReceivedTSPublicKey(string publicKey)
         {
-            IMsTscAxEvents_OnReceivedTSPublicKeyEvent __testAutoGenPrefixOnReceivedTSPublicKey = new IMsTscAxEvents_OnReceivedTSPublicKeyEvent(publicKey);
+            IMsTscAxEvents_OnReceivedTSPublicKeyEvent e = new IMsTscAxEvents_OnReceivedTSPublicKeyEvent(publicKey);
             // Returning the parent's result lets the host accept or reject the server's public
             // key. That decision must happen synchronously, before this callback returns.
-            bool _retVal = parent.RaiseOnReceivedTSPublicKey(parent, __testAutoGenPrefixOnReceivedTSPublicKey);
+            bool _retVal = parent.RaiseOnReceivedTSPublicKey(parent, e);
             return _retVal;
         }
     
         public virtual MSTSCLib.AutoReconnectContinueState OnAutoReconnecting(int disconnectReason, int attemptCount)
         {
-            IMsTscAxEvents_OnAutoReconnectingEvent __testAutoGenPrefixOnAutoReconnecting = new IMsTscAxEvents_OnAutoReconnectingEvent(disconnectReason, attemptCount);
+            IMsTscAxEvents_OnAutoReconnectingEvent e = new IMsTscAxEvents_OnAutoReconnectingEvent(disconnectReason, attemptCount);
             // The returned state tells the control whether to keep retrying the reconnect. It is
             // asked once per attempt, and attemptCount identifies which try this is.
-            MSTSCLib.AutoReconnectContinueState _retVal = parent.RaiseOnAutoReconnecting(parent, __testAutoGenPrefixOnAutoReconnecting);
+            MSTSCLib.AutoReconnectContinueState _retVal = parent.RaiseOnAutoReconnecting(parent, e);
             return _retVal;
         }
 
         public virtual void OnAuthenticationWarningDisplayed()
         {
-            System.EventArgs __testAutoGenPrefixOnAuthenticationWarningDisplayed = new System.EventArgs();
-            parent.RaiseOnAuthenticationWarningDisplayed(parent, __testAutoGenPrefixOnAuthenticationWarningDisplayed);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnAuthenticationWarningDisplayed(parent, e);
         }
     
         public virtual void OnAuthenticationWarningDismissed()
         {
-            System.EventArgs __testAutoGenPrefixOnAuthenticationWarningDismissed = new System.EventArgs();
-            parent.RaiseOnAuthenticationWarningDismissed(parent, __testAutoGenPrefixOnAuthenticationWarningDismissed);
+            System.EventArgs e = new System.EventArgs();
+            parent.RaiseOnAuthenticationWarningDismissed(parent, e);
         }
     
         public virtual void OnRemoteProgramResult(string bstrRemoteProgram, MSTSCLib.RemoteProgramResult lError, bool vbIsExecutable)
         {
             // The program name, result and executable flag are forwarded together, so handlers get
             // the whole outcome in one event.
-            IMsTscAxEvents_OnRemoteProgramResultEvent __testAutoGenPrefixOnRemoteProgramResult = new IMsTscAxEvents_OnRemoteProgramResultEvent(bstrRemoteProgram, lError, vbIsExecutable);
-            parent.RaiseOnRemoteProgramResult(parent, __testAutoGenPrefixOnRemoteProgramResult);
+            IMsTscAxEvents_OnRemoteProgramResultEvent e = new IMsTscAxEvents_OnRemoteProgramResultEvent(bstrRemoteProgram, lError, vbIsExecutable);
+            parent.RaiseOnRemoteProgramResult(parent, e);
         }
     
         public virtual void OnRemoteProgramDisplayed(bool vbDisplayed, uint uDisplayInformation)
         {
             // uDisplayInformation is an unsigned value and is passed on without conversion.
-            IMsTscAxEvents_OnRemoteProgramDisplayedEvent __testAutoGenPrefixOnRemoteProgramDisplayed = new IMsTscAxEvents_OnRemoteProgramDisplayedEvent(vbDisplayed, uDisplayInformation);
-            parent.RaiseOnRemoteProgramDisplayed(parent, __testAutoGenPrefixOnRemoteProgramDisplayed);
+            IMsTscAxEvents_OnRemoteProgramDisplayedEvent e = new IMsTscAxEvents_OnRemoteProgramDisplayedEvent(vbDisplayed, uDisplayInformation);
+            parent.RaiseOnRemoteProgramDisplayed(parent, e);
         }
     
         public virtual void OnLogonError(int lError)
         {
-            IMsTscAxEvents_OnLogonErrorEvent __testAutoGenPrefixOnLogonError = new IMsTscAxEvents_OnLogonErrorEvent(lError);
-            parent.RaiseOnLogonError(parent, __testAutoGenPrefixOnLogonError);
+            IMsTscAxEvents_OnLogonErrorEvent e = new IMsTscAxEvents_OnLogonErrorEvent(lError);
+            parent.RaiseOnLogonError(parent, e);
         }
     
         public virtual void OnFocusReleased(int iDirection)
         {
             // iDirection is forwarded as is; handlers use it to decide where focus moves next.
-            IMsTscAxEvents_OnFocusReleasedEvent __testAutoGenPrefixOnFocusReleased = new IMsTscAxEvents_OnFocusReleasedEvent(iDirection);
-            parent.RaiseOnFocusReleased(parent, __testAutoGenPrefixOnFocusReleased);
+            IMsTscAxEvents_OnFocusReleasedEvent e = new IMsTscAxEvents_OnFocusReleasedEvent(iDirection);
+            parent.RaiseOnFocusReleased(parent, e);
         }
     
         public virtual void OnUserNameAcquired(string bstrUserName)
         {
-            IMsTscAxEvents_OnUserNameAcquiredEvent __testAutoGenPrefixOnUserNameAcquired = new IMsTscAxEvents_OnUserNameAcquiredEvent(bstrUserName);
-            parent.RaiseOnUserNameAcquired(parent, __testAutoGenPrefixOnUserNameAcquired);
+            IMsTscAxEvents_OnUserNameAcquiredEvent e = new IMsTscAxEvents_OnUserNameAcquiredEvent(bstrUserName);
+            parent.RaiseOnUserNameAcquired(parent, e);
         }
     
         public virtual void OnMouseInputModeChanged(bool fMouseModeRelative)
         {
             // The flag is true when the mouse input mode is relative.
-            IMsTscAxEvents_OnMouseInputModeChangedEvent __testAutoGenPrefixOnMouseInputModeChanged = new IMsTscAxEvents_OnMouseInputModeChangedEvent(fMouseModeRelative);
-            parent.RaiseOnMouseInputModeChanged(parent, __testAutoGenPrefixOnMouseInputModeChanged);
+            IMsTscAxEvents_OnMouseInputModeChangedEvent e = new IMsTscAxEvents_OnMouseInputModeChangedEvent(fMouseModeRelative);
+            parent.RaiseOnMouseInputModeChanged(parent, e);
         }
 
         /// <summary>
@@ -196,8 +196,8 @@ namespace AxMSTSCLib
         /// </summary>
         public virtual void OnServiceMessageRecieved(string serviceMessage)
         {
-            IMsTscAxEvents_OnServiceMessageRecievedEvent __testAutoGenPrefixOnServiceMessageRecieved = new IMsTscAxEvents_OnServiceMessageRecievedEvent(serviceMessage);
-            parent.RaiseOnServiceMessageRecieved(parent, __testAutoGenPrefixOnServiceMessageRecieved);
+            IMsTscAxEvents_OnServiceMessageRecievedEvent e = new IMsTscAxEvents_OnServiceMessageRecievedEvent(serviceMessage);
+            parent.RaiseOnServiceMessageRecieved(parent, e);
         }
     }
 }
