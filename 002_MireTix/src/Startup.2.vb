@@ -147,7 +147,7 @@ Partial Public Class Startup
         DerivedDir = Path.GetDirectoryName(GetType(Startup).Assembly.Location)
         ' ToLower on both sides makes the prefix test ignore case, because Windows paths do. A
         ' program started from inside the temp folder is flagged True.
-        DerivedDirIsTemp = CBool(IIf(DerivedDir.ToLower().StartsWith(Path.GetTempPath().ToLower()), True, False))
+        DerivedDirIsTemp = DerivedDir.ToLower().StartsWith(Path.GetTempPath().ToLower())
     End Sub
 
     Public Sub New()

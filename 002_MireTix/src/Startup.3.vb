@@ -46,7 +46,7 @@ Partial Public Class Startup
         dlg = New MiscDlgControls
 
         If dlg.loadIniParameters() = False Then
-            Dim dRes As DialogResult = MessageBox.Show(SR.GetText(SRId.msgHasOptionFileProblems), SR.GetText(SRId.MsgBoxCaption), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(SR.GetText(SRId.msgHasOptionFileProblems), SR.GetText(SRId.MsgBoxCaption), MessageBoxButtons.OK, MessageBoxIcon.Error)
             End
             Return
         End If
@@ -292,14 +292,14 @@ Partial Public Class Startup
 
         Try
             'read color depth and display adaption from ini
-            Dim iniWindowSize As String = dlg.iniGetSectionFieldValue(strGeneralSection, "ColorDeep", "")
-            If Not String.IsNullOrEmpty(iniWindowSize) Then
-                If Not Int32.TryParse(iniWindowSize, iniColorDeep) Then iniColorDeep = 0
+            Dim iniFieldValue As String = dlg.iniGetSectionFieldValue(strGeneralSection, "ColorDeep", "")
+            If Not String.IsNullOrEmpty(iniFieldValue) Then
+                If Not Int32.TryParse(iniFieldValue, iniColorDeep) Then iniColorDeep = 0
             End If
 
-            iniWindowSize = dlg.iniGetSectionFieldValue(strGeneralSection, "AdaptDisplay", "")
-            If Not String.IsNullOrEmpty(iniWindowSize) Then
-                If Not Boolean.TryParse(iniWindowSize, iniAdaptDisplay) Then iniAdaptDisplay = False
+            iniFieldValue = dlg.iniGetSectionFieldValue(strGeneralSection, "AdaptDisplay", "")
+            If Not String.IsNullOrEmpty(iniFieldValue) Then
+                If Not Boolean.TryParse(iniFieldValue, iniAdaptDisplay) Then iniAdaptDisplay = False
             End If
 
         Catch
